@@ -87,7 +87,7 @@ Partial Class Form2
         Me.DataGridView_xminfo.RowHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.DataGridView_xminfo.RowHeadersWidth = 20
         Me.DataGridView_xminfo.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.DataGridView_xminfo.RowTemplate.Height = 18
+        Me.DataGridView_xminfo.RowTemplate.Height = 23
         Me.DataGridView_xminfo.Size = New System.Drawing.Size(480, 754)
         Me.DataGridView_xminfo.TabIndex = 68
         '

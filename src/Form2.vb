@@ -260,7 +260,7 @@ Public Class Form2
                 Me.TextBoxpaixuhou.Clear()
                 Me.DataGridView_xminfo.DataSource = Nothing
 
-                Dim orgtext As String = Me.TxtBoxchushi.Text.Trim
+                Dim orgtext As String = String.Join(vbCrLf, Me.TxtBoxchushi.Lines).Trim
                 ' Every character of the line-break setting is a separate separator, and each is
                 ' turned into CRLF. If the setting is empty or unreadable, only the existing line
                 ' breaks split names.
@@ -813,7 +813,7 @@ Public Class Form2
             Else
                 Me.TextBoxhuafenhou.Clear()
 
-                Dim orgtext As String = Me.TxtBoxchushi.Text.Trim
+                Dim orgtext As String = String.Join(vbCrLf, Me.TxtBoxchushi.Lines).Trim
                 For i = 0 To (gethuanhangfuhao.Length - 1)
                     orgtext = orgtext.Replace(gethuanhangfuhao.Substring(i, 1), vbCrLf)
                 Next
