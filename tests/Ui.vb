@@ -1,6 +1,3 @@
-Imports System.Threading
-Imports WindowsApplication1
-
 ''' <summary>
 ''' Does what a start does: the data files in a new current directory, the stroke database where
 ''' Form2_Load looks, a desktop folder for exports; then runs the forms on their own UI thread and
@@ -30,6 +27,7 @@ Public Class Ui
                                 ready.Set()
                                 Application.Run()
                             End Sub)
+        thread.IsBackground = True
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
         ready.WaitOne()
@@ -79,11 +77,21 @@ Public Class Ui
         Run(Sub() CType(Control(name), Button).PerformClick(), dialogAnswers)
     End Sub
 
+    ''' <summary>Changes settings in 参数设置 as a user does, saves them and closes the dialog.</summary>
+    Public Sub Settings(ByVal change As Action(Of Form))
+        Click("Btnpata_set", New Action(Of Form)(Sub(dialog)
+                                                      change(dialog)
+                                                      CType(dialog.Controls("Button_save"), Button).PerformClick()
+                                                      CType(dialog.Controls("Button_close"), Button).PerformClick()
+                                                  End Sub), "OK")
+    End Sub
+
     Public Function Control(ByVal name As String) As Control
         Return Form.Controls(name)
     End Function
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+        answered.RemoveWhere(Function(dialog) Not dialog.Visible)
         For Each dialog As Form In Application.OpenForms
             If dialog Is Form OrElse Not dialog.Visible OrElse answered.Contains(dialog) Then Continue For
             answered.Add(dialog)
@@ -103,9 +111,12 @@ Public Class Ui
             Return
         End If
         Dim input = dialog.Controls.OfType(Of TextBox)().FirstOrDefault()
-        If input IsNot Nothing Then input.Text = CStr(reply)
+        If input IsNot Nothing Then
+            input.Text = CStr(reply)
+            reply = "OK"
+        End If
         For Each button In dialog.Controls.OfType(Of Button)()
-            If input IsNot Nothing OrElse button.Text = If(CStr(reply), "OK") Then
+            If button.Text = If(CStr(reply), "OK") Then
                 button.PerformClick()
                 Return
             End If

@@ -1,0 +1,80 @@
+<Collection("ui")>
+Public Class SortTests
+    Private ReadOnly ui As Ui
+    Private ReadOnly form As Form2
+
+    ''' <summary>Five names through steps 1 to 3. 小 has 3 strokes, 王 4, 李 and 张 7 each, and
+    ''' 李's order 1234521 comes before 张's 5153154; 四 has 5 strokes, 华 6.</summary>
+    Public Sub New(ByVal ui As Ui)
+        Me.ui = ui
+        form = ui.Open()
+        ui.Run(Sub() ui.Control("TxtBoxchushi").Text = "张三、李华、王五、李四、小明")
+        ui.Click("Btnzh1", "OK")
+        ui.Click("btnzhh2", "OK")
+        ui.Click("btnzhh3", "OK")
+    End Sub
+
+    Private Function Lines(ByVal box As String) As String()
+        Return CType(ui.Control(box), TextBox).Lines
+    End Function
+
+    <Fact>
+    Public Sub J4_StepThreeSortsByFirstStrokesThenStrokeOrderThenTheRest()
+        Assert.Equal({"小明", "王五", "李四", "李华", "张三"}, Lines("TextBoxpaixuhou"))
+        Dim grid = CType(ui.Control("DataGridView_xminfo"), DataGridView)
+        Assert.Equal(5, grid.Rows.Count - If(grid.AllowUserToAddRows, 1, 0))
+        Assert.Equal("李四", grid.Rows(2).Cells(1).Value)
+        Assert.Equal("1234521", grid.Rows(2).Cells(5).Value)
+    End Sub
+
+    <Fact>
+    Public Sub J5_DetailButtonHidesAndShowsTheGrid()
+        ui.Click("btnzhh4")
+        Assert.False(ui.Control("DataGridView_xminfo").Visible)
+        Assert.Equal(647, form.Width)
+        ui.Click("btnzhh4")
+        Assert.True(ui.Control("DataGridView_xminfo").Visible)
+        Assert.Equal(1024, form.Width)
+    End Sub
+
+    <Fact>
+    Public Sub J6_SyncBoxesShowSortedOrderWhileChecked()
+        For Each pair In {({"ChBox_2", "TextBoxhuafenhou"}), ({"ChBox_3", "TextBoxtiquhou"})}
+            ui.Run(Sub() CType(ui.Control(pair(0)), CheckBox).Checked = True)
+            Assert.Equal({"小明", "王五", "李四", "李华", "张三"}, Lines(pair(1)))
+            ui.Run(Sub() CType(ui.Control(pair(0)), CheckBox).Checked = False)
+            Assert.Equal({"张三", "李华", "王五", "李四", "小明"}, Lines(pair(1)))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub J7_ExportWritesTheJoinedLinesToTheDesktop()
+        Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        For Each old In Directory.GetFiles(desktop, "*.txt")
+            File.Delete(old)
+        Next
+        ui.Click("Btn_copy_4", "OK")
+        Assert.Equal("小明、王五、李四、李华、张三", File.ReadAllText(Directory.GetFiles(desktop, "*.txt").Single()).TrimEnd())
+
+        ui.Settings(Sub(dialog) dialog.Controls("ComboBox_dcfh").Text = "|")
+        File.Delete(Directory.GetFiles(desktop, "*.txt").Single())
+        ui.Click("Btn_copy_3", "OK")
+        Assert.Equal("张三|李华|王五|李四|小明", File.ReadAllText(Directory.GetFiles(desktop, "*.txt").Single()).TrimEnd())
+    End Sub
+
+    <Fact>
+    Public Sub J9_SavedSettingsSplitNamesAndChangeTheSortRule()
+        ui.Settings(Sub(dialog)
+                        dialog.Controls("TextBox_hhfh").Text = "/"
+                        CType(dialog.Controls("ComboBox_pxgz"), ComboBox).SelectedIndex = 1
+                    End Sub)
+        ui.Run(Sub() ui.Control("TxtBoxchushi").Text = "李四/张三、王五")
+        ui.Click("Btnzh1", "OK")
+        Assert.Equal({"李四", "张三、王五"}, Lines("TextBoxhuafenhou"))
+        ui.Run(Sub() ui.Control("TxtBoxchushi").Text = "李四/张三")
+        ui.Click("Btnzh1", "OK")
+        ui.Click("btnzhh2", "OK")
+        ui.Click("btnzhh3", "OK")
+        Assert.Equal({"张三", "李四"}, Lines("TextBoxpaixuhou"))
+    End Sub
+End Class
