@@ -91,10 +91,10 @@ Public Class Ui
     End Function
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
-        answered.RemoveWhere(Function(dialog) Not dialog.Visible)
         For Each dialog As Form In Application.OpenForms
             If dialog Is Form OrElse Not dialog.Visible OrElse answered.Contains(dialog) Then Continue For
             answered.Add(dialog)
+            AddHandler dialog.FormClosed, Sub() answered.Remove(dialog)
             Dim reply As Object
             SyncLock answers
                 reply = If(answers.Count > 0, answers.Dequeue(), Nothing)
