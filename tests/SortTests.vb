@@ -8,19 +8,15 @@ Public Class SortTests
     Public Sub New(ByVal ui As Ui)
         Me.ui = ui
         form = ui.Open()
-        ui.Run(Sub() ui.Control("TxtBoxchushi").Text = "张三、李华、王五、李四、小明")
+        ui.Paste("张三、李华、王五、李四、小明")
         ui.Click("Btnzh1", "OK")
         ui.Click("btnzhh2", "OK")
         ui.Click("btnzhh3", "OK")
     End Sub
 
-    Private Function Lines(ByVal box As String) As String()
-        Return CType(ui.Control(box), TextBox).Lines
-    End Function
-
     <Fact>
     Public Sub J4_StepThreeSortsByFirstStrokesThenStrokeOrderThenTheRest()
-        Assert.Equal({"小明", "王五", "李四", "李华", "张三"}, Lines("TextBoxpaixuhou"))
+        Assert.Equal({"小明", "王五", "李四", "李华", "张三"}, ui.Lines("TextBoxpaixuhou"))
         Dim grid = CType(ui.Control("DataGridView_xminfo"), DataGridView)
         Assert.Equal(5, grid.Rows.Count - If(grid.AllowUserToAddRows, 1, 0))
         Assert.Equal("李四", grid.Rows(2).Cells(1).Value)
@@ -41,9 +37,9 @@ Public Class SortTests
     Public Sub J6_SyncBoxesShowSortedOrderWhileChecked()
         For Each pair In {({"ChBox_2", "TextBoxhuafenhou"}), ({"ChBox_3", "TextBoxtiquhou"})}
             ui.Run(Sub() CType(ui.Control(pair(0)), CheckBox).Checked = True)
-            Assert.Equal({"小明", "王五", "李四", "李华", "张三"}, Lines(pair(1)))
+            Assert.Equal({"小明", "王五", "李四", "李华", "张三"}, ui.Lines(pair(1)))
             ui.Run(Sub() CType(ui.Control(pair(0)), CheckBox).Checked = False)
-            Assert.Equal({"张三", "李华", "王五", "李四", "小明"}, Lines(pair(1)))
+            Assert.Equal({"张三", "李华", "王五", "李四", "小明"}, ui.Lines(pair(1)))
         Next
     End Sub
 
@@ -68,13 +64,13 @@ Public Class SortTests
                         dialog.Controls("TextBox_hhfh").Text = "/"
                         CType(dialog.Controls("ComboBox_pxgz"), ComboBox).SelectedIndex = 1
                     End Sub)
-        ui.Run(Sub() ui.Control("TxtBoxchushi").Text = "李四/张三、王五")
+        ui.Paste("李四/张三、王五")
         ui.Click("Btnzh1", "OK")
-        Assert.Equal({"李四", "张三、王五"}, Lines("TextBoxhuafenhou"))
-        ui.Run(Sub() ui.Control("TxtBoxchushi").Text = "李四/张三")
+        Assert.Equal({"李四", "张三、王五"}, ui.Lines("TextBoxhuafenhou"))
+        ui.Paste("李四/张三")
         ui.Click("Btnzh1", "OK")
         ui.Click("btnzhh2", "OK")
         ui.Click("btnzhh3", "OK")
-        Assert.Equal({"张三", "李四"}, Lines("TextBoxpaixuhou"))
+        Assert.Equal({"张三", "李四"}, ui.Lines("TextBoxpaixuhou"))
     End Sub
 End Class

@@ -6,18 +6,10 @@ Public Class StepTests
         Me.ui = ui
     End Sub
 
-    Private Sub Paste(ByVal text As String)
-        ui.Run(Sub() ui.Control("TxtBoxchushi").Text = text)
-    End Sub
-
-    Private Function Lines(ByVal box As String) As String()
-        Return CType(ui.Control(box), TextBox).Lines
-    End Function
-
     ''' <summary>Pastes the names and runs steps 1 and 2, each answered with OK.</summary>
     Private Function Extract(ByVal text As String) As Form2
         Dim form = ui.Open()
-        Paste(text)
+        ui.Paste(text)
         ui.Click("Btnzh1", "OK")
         ui.Click("btnzhh2", "OK")
         Return form
@@ -28,12 +20,12 @@ Public Class StepTests
         ui.Open()
         ui.Click("Btnzh1", "OK")
         Assert.Contains("请在原始排序框中键入", ui.Seen(0))
-        Assert.Empty(Lines("TextBoxhuafenhou"))
+        Assert.Empty(ui.Lines("TextBoxhuafenhou"))
         Assert.False(ui.Control("btnzhh2").Enabled)
 
-        Paste("张三、李四" & vbCrLf & vbCrLf & "王五,赵六")
+        ui.Paste("张三、李四" & vbCrLf & vbCrLf & "王五,赵六")
         ui.Click("Btnzh1", "OK")
-        Assert.Equal({"张三", "李四", "王五", "赵六"}, Lines("TextBoxhuafenhou"))
+        Assert.Equal({"张三", "李四", "王五", "赵六"}, ui.Lines("TextBoxhuafenhou"))
         Assert.Contains("共有 4 个", ui.Seen(0))
         Assert.True(ui.Control("btnzhh2").Enabled)
     End Sub
@@ -42,13 +34,13 @@ Public Class StepTests
     Public Sub NamesTypedOneALineWithBareLineFeedsStaySeparate()
         Dim form = Extract("张三" & vbLf & vbLf & "李四" & vbLf & "王五")
         Assert.Equal(2, form.indexxm)
-        Assert.Equal({"张三", "李四", "王五"}, Lines("TextBoxtiquhou"))
+        Assert.Equal({"张三", "李四", "王五"}, ui.Lines("TextBoxtiquhou"))
     End Sub
 
     <Fact>
     Public Sub J3_StepTwoKeepsUpToThreeHanCharactersBeforeAnAnnotationMarkWithTheirStrokes()
         Dim form = Extract("张三(组长)" & vbCrLf & "Tom李 小明明" & vbCrLf & "王（五")
-        Assert.Equal({"张三", "李小明", "王"}, Lines("TextBoxtiquhou"))
+        Assert.Equal({"张三", "李小明", "王"}, ui.Lines("TextBoxtiquhou"))
         Assert.Equal({"张", "0", "三"}, {form.xm_1(0), form.xm_2(0), form.xm_3(0)})
         Assert.Equal({7, 0, 3}, {form.xmbh_1(0), form.xmbh_2(0), form.xmbh_3(0)})
         Assert.Equal({"5153154", "0", "111"}, {form.xmbs_1(0), form.xmbs_2(0), form.xmbs_3(0)})
@@ -59,7 +51,7 @@ Public Class StepTests
     <Fact>
     Public Sub J3_AnUnknownCharacterIsAskedForAndOutOfRangeAnswersAreAskedAgain()
         Dim form = ui.Open()
-        Paste("丂")
+        ui.Paste("丂")
         ui.Click("Btnzh1", "OK")
         ui.Click("btnzhh2", "61", "OK", "9", "126", "OK", "12345", "OK")
         Assert.Contains("0 到 60", ui.Seen(1))
@@ -71,18 +63,18 @@ Public Class StepTests
     <Fact>
     Public Sub J3_TheTrialEditionKeeps15Of16Names()
         Dim form = ui.Open()
-        Paste(String.Join("、", Enumerable.Repeat("王五", 16)))
+        ui.Paste(String.Join("、", Enumerable.Repeat("王五", 16)))
         ui.Click("Btnzh1", "OK")
         ui.Click("btnzhh2", "OK", "OK")
         Assert.Contains("只能处理 15 个姓名", ui.Seen(0))
         Assert.Equal(14, form.indexxm)
-        Assert.Equal(15, Lines("TextBoxtiquhou").Length)
+        Assert.Equal(15, ui.Lines("TextBoxtiquhou").Length)
     End Sub
 
     <Fact>
     Public Sub J3_ANameOver25CharactersStopsStepTwo()
         ui.Open()
-        Paste("张三、" & New String("李"c, 26))
+        ui.Paste("张三、" & New String("李"c, 26))
         ui.Click("Btnzh1", "OK")
         ui.Click("btnzhh2", "OK")
         Assert.Contains("最多允许有25个汉字", ui.Seen(0))

@@ -90,6 +90,15 @@ Public Class Ui
         Return Form.Controls(name)
     End Function
 
+    ''' <summary>Puts the text into the raw box, as a paste does.</summary>
+    Public Sub Paste(ByVal text As String)
+        Run(Sub() Control("TxtBoxchushi").Text = text)
+    End Sub
+
+    Public Function Lines(ByVal box As String) As String()
+        Return CType(Control(box), TextBox).Lines
+    End Function
+
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         For Each dialog As Form In Application.OpenForms
             If dialog Is Form OrElse Not dialog.Visible OrElse answered.Contains(dialog) Then Continue For

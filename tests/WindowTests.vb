@@ -19,7 +19,7 @@ Public Class WindowTests
     <Fact>
     Public Sub J8_ClearEmptiesTheRawBoxOnlyAfterYes()
         ui.Open()
-        ui.Run(Sub() ui.Control("TxtBoxchushi").Text = "张三")
+        ui.Paste("张三")
         ui.Click("Buttonclr", "No")
         Assert.Equal("张三", ui.Control("TxtBoxchushi").Text)
         ui.Click("Buttonclr", "Yes")
