@@ -35,9 +35,9 @@ Public Class Ui
 
     ''' <summary>A new Form2 on fresh copies of the two small databases, as the program starts.</summary>
     Public Function Open() As Form2
-        For Each name In {"xmbiao.mdb", "data\parainfobiao.mdb"}
-            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(Environment.CurrentDirectory, name.Replace("\", "/"))))
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name.Replace("\", "/")), Path.Combine(Environment.CurrentDirectory, name.Replace("\", "/")), True)
+        Directory.CreateDirectory("data")
+        For Each name In {"xmbiao.mdb", "data/parainfobiao.mdb"}
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name), name, True)
         Next
         Run(Sub()
                 If Form IsNot Nothing Then Form.Dispose()
