@@ -34,7 +34,7 @@ Partial Class Form_about
         Me.TextBox_about.ReadOnly = True
         Me.TextBox_about.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBox_about.Size = New System.Drawing.Size(600, 440)
-        Me.TextBox_about.TabIndex = 0
+        Me.TextBox_about.TabIndex = 1
         Me.TextBox_about.Text = "本系统按姓名中汉字的笔画对姓名名单自动排序。" & vbCrLf & vbCrLf & _
             "使用方法（绿色按钮为下一步应按的按钮）：" & vbCrLf & _
             "1. 将要排序的姓名名单粘贴或键入左边的原始数据框中。" & vbCrLf & _
@@ -62,7 +62,7 @@ Partial Class Form_about
         Me.Button_close.Margin = New System.Windows.Forms.Padding(4)
         Me.Button_close.Name = "Button_close"
         Me.Button_close.Size = New System.Drawing.Size(97, 30)
-        Me.Button_close.TabIndex = 1
+        Me.Button_close.TabIndex = 0
         Me.Button_close.Text = "关闭"
         Me.Button_close.UseVisualStyleBackColor = True
         '
