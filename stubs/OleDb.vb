@@ -22,11 +22,11 @@ Namespace OleDb
         End Sub
 
         Public Sub Close()
-            If Connection IsNot Nothing Then Connection.Close()
+            Connection.Close()
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            If Connection IsNot Nothing Then Connection.Dispose()
+            Connection.Dispose()
         End Sub
     End Class
 
