@@ -46,16 +46,18 @@ Public Class SortTests
     <Fact>
     Public Sub J7_ExportWritesTheJoinedLinesToTheDesktop()
         Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
-        For Each old In Directory.GetFiles(desktop, "*.txt")
-            File.Delete(old)
-        Next
-        ui.Click("Btn_copy_4", "OK")
-        Assert.Equal("小明、王五、李四、李华、张三", File.ReadAllText(Directory.GetFiles(desktop, "*.txt").Single()).TrimEnd())
+        Dim export = Function(button As String)
+                         Dim before = Directory.GetFiles(desktop, "*.txt")
+                         ui.Click(button, "OK")
+                         Dim written = Directory.GetFiles(desktop, "*.txt").Except(before).Single()
+                         Dim text = File.ReadAllText(written).TrimEnd()
+                         File.Delete(written)
+                         Return text
+                     End Function
+        Assert.Equal("小明、王五、李四、李华、张三", export("Btn_copy_4"))
 
         ui.Settings(Sub(dialog) dialog.Controls("ComboBox_dcfh").Text = "|")
-        File.Delete(Directory.GetFiles(desktop, "*.txt").Single())
-        ui.Click("Btn_copy_3", "OK")
-        Assert.Equal("张三|李华|王五|李四|小明", File.ReadAllText(Directory.GetFiles(desktop, "*.txt").Single()).TrimEnd())
+        Assert.Equal("张三|李华|王五|李四|小明", export("Btn_copy_3"))
     End Sub
 
     <Fact>
