@@ -376,6 +376,8 @@ Public Class Form2
                 ' already in xmbiao when it exits, and the extraction steps below do not run.
                 If xm(j).Length > 25 Then
                     MsgBox("整理后的每个姓名最多允许有25个汉字。" & vbCrLf & "您可以通过 [参数设置] 窗口 [拆分换行标记] 功能重新设置拆分换行标记后，对原始姓名重新进行整理！", MsgBoxStyle.Exclamation)
+                    mydb_conn.Close()
+                    mydb_conn.Dispose()
                     Exit Sub
                 End If
                 Dim inssqlstr = "insert into xmbiao(xmid,xmzzhengli) values (?,?)"
@@ -765,10 +767,9 @@ Public Class Form2
             For i = 0 To Me.TextBoxhuafenhou.Lines.Length - 1
                 strzf = strzf + Me.TextBoxhuafenhou.Lines(i).Trim() & strfh
             Next
-            ' This drops the final character, which for a one-character separator is the trailing
-            ' separator. A result of one character is left as is.
+            ' This drops the trailing separator. A result of one character is left as is.
             If strzf.Length > 1 Then
-                strzf = strzf.Substring(0, strzf.Length - 1)
+                strzf = strzf.Substring(0, strzf.Length - strfh.Length)
             End If
 
             Dim current_time As String
@@ -906,7 +907,7 @@ Public Class Form2
                 strzf = strzf + Me.TextBoxtiquhou.Lines(i).Trim() & strfh
             Next
             If strzf.Length > 1 Then
-                strzf = strzf.Substring(0, strzf.Length - 1)
+                strzf = strzf.Substring(0, strzf.Length - strfh.Length)
             End If
             Dim current_time As String
             current_time = Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\兴远姓名笔画排序系统_" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & ".txt"
@@ -950,7 +951,7 @@ Public Class Form2
                 strzf = strzf + Me.TextBoxpaixuhou.Lines(i).Trim() & strfh
             Next
             If strzf.Length > 1 Then
-                strzf = strzf.Substring(0, strzf.Length - 1)
+                strzf = strzf.Substring(0, strzf.Length - strfh.Length)
             End If
             Dim current_time As String
             current_time = Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\兴远姓名笔画排序系统_" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & ".txt"
@@ -1002,11 +1003,14 @@ Public Class Form2
     ''' <summary>
     ''' Returns the stroke count, stroke order and same-order rank of one character through the
     ''' ByRef arguments. If the character is not in hanzibiao, the user is asked for the values. On
-    ''' an exception, the arguments the code had not yet assigned keep the caller's values.
+    ''' an exception, the arguments the code had not yet assigned are 0, "" and 0.
     ''' </summary>
     Sub getbihuanandbishun(ByVal strhz As String, ByRef intbihua As Integer, ByRef strbishun As String, ByRef inttongbishun_sx As Integer)
+        intbihua = 0
+        strbishun = ""
+        inttongbishun_sx = 0
+        Dim mydb_conn2 As New OleDb.OleDbConnection
         Try
-            Dim mydb_conn2 As New OleDb.OleDbConnection
             mydb_conn2.ConnectionString = "Provider=Microsoft.jet.oledb.4.0;Data source=" & strsjwj & ";"
             mydb_conn2.Open()
             Dim strsql As String = "select bihua_z ,bishun,tongbishun_sx from hanzibiao where hanzi=?"
@@ -1061,6 +1065,8 @@ Public Class Form2
             mydb_conn2.Dispose()
         Catch ex As Exception
             MessageBox.Show("出错了，错误代码为211003，请与售后服务联系！", "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            mydb_conn2.Close()
+            mydb_conn2.Dispose()
 
         End Try
 
