@@ -15,7 +15,7 @@ Public Class SortTests
     End Sub
 
     <Fact>
-    Public Sub J4_StepThreeSortsByFirstStrokesThenStrokeOrderThenTheRest()
+    Public Sub StepThreeSortsByFirstStrokesThenStrokeOrderThenTheRest()
         Assert.Equal({"小明", "王五", "李四", "李华", "张三"}, ui.Lines("TextBoxpaixuhou"))
         Dim grid = CType(ui.Control("DataGridView_xminfo"), DataGridView)
         Assert.Equal(5, grid.Rows.Count - If(grid.AllowUserToAddRows, 1, 0))
@@ -24,7 +24,7 @@ Public Class SortTests
     End Sub
 
     <Fact>
-    Public Sub J5_DetailButtonHidesAndShowsTheGrid()
+    Public Sub DetailButtonHidesAndShowsTheGrid()
         ui.Click("btnzhh4")
         Assert.False(ui.Control("DataGridView_xminfo").Visible)
         Assert.Equal(647, form.Width)
@@ -34,7 +34,7 @@ Public Class SortTests
     End Sub
 
     <Fact>
-    Public Sub J6_SyncBoxesShowSortedOrderWhileChecked()
+    Public Sub SyncBoxesShowSortedOrderWhileChecked()
         For Each pair In {({"ChBox_2", "TextBoxhuafenhou"}), ({"ChBox_3", "TextBoxtiquhou"})}
             ui.Run(Sub() CType(ui.Control(pair(0)), CheckBox).Checked = True)
             Assert.Equal({"小明", "王五", "李四", "李华", "张三"}, ui.Lines(pair(1)))
@@ -44,7 +44,7 @@ Public Class SortTests
     End Sub
 
     <Fact>
-    Public Sub J7_ExportWritesTheJoinedLinesToTheDesktop()
+    Public Sub ExportWritesTheJoinedLinesToTheDesktop()
         Dim desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         Dim export = Function(button As String)
                          Dim before = Directory.GetFiles(desktop, "*.txt")
@@ -61,7 +61,7 @@ Public Class SortTests
     End Sub
 
     <Fact>
-    Public Sub J9_SavedSettingsSplitNamesAndChangeTheSortRule()
+    Public Sub SavedSettingsSplitNamesAndChangeTheSortRule()
         ui.Settings(Sub(dialog)
                         dialog.Controls("TextBox_hhfh").Text = "/"
                         CType(dialog.Controls("ComboBox_pxgz"), ComboBox).SelectedIndex = 1

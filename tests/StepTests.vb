@@ -16,7 +16,7 @@ Public Class StepTests
     End Function
 
     <Fact>
-    Public Sub J2_StepOneSplitsAtEverySeparatorAndDropsBlankLinesAndAnEmptyBoxOnlyPrompts()
+    Public Sub StepOneSplitsAtEverySeparatorAndDropsBlankLinesAndAnEmptyBoxOnlyPrompts()
         ui.Open()
         ui.Click("Btnzh1", "OK")
         Assert.Contains("请在原始排序框中键入", ui.Seen(0))
@@ -38,7 +38,7 @@ Public Class StepTests
     End Sub
 
     <Fact>
-    Public Sub J3_StepTwoKeepsUpToThreeHanCharactersBeforeAnAnnotationMarkWithTheirStrokes()
+    Public Sub StepTwoKeepsUpToThreeHanCharactersBeforeAnAnnotationMarkWithTheirStrokes()
         Dim form = Extract("张三(组长)" & vbCrLf & "Tom李 小明明" & vbCrLf & "王（五")
         Assert.Equal({"张三", "李小明", "王"}, ui.Lines("TextBoxtiquhou"))
         Assert.Equal({"张", "0", "三"}, {form.xm_1(0), form.xm_2(0), form.xm_3(0)})
@@ -49,7 +49,7 @@ Public Class StepTests
     End Sub
 
     <Fact>
-    Public Sub J3_AnUnknownCharacterIsAskedForAndOutOfRangeAnswersAreAskedAgain()
+    Public Sub AnUnknownCharacterIsAskedForAndOutOfRangeAnswersAreAskedAgain()
         Dim form = ui.Open()
         ui.Paste("丂")
         ui.Click("Btnzh1", "OK")
@@ -61,7 +61,7 @@ Public Class StepTests
     End Sub
 
     <Fact>
-    Public Sub J3_TheTrialEditionKeeps15Of16Names()
+    Public Sub TheTrialEditionKeeps15Of16Names()
         Dim form = ui.Open()
         ui.Paste(String.Join("、", Enumerable.Repeat("王五", 16)))
         ui.Click("Btnzh1", "OK")
@@ -72,7 +72,7 @@ Public Class StepTests
     End Sub
 
     <Fact>
-    Public Sub J3_ANameOver25CharactersStopsStepTwo()
+    Public Sub ANameOver25CharactersStopsStepTwo()
         ui.Open()
         ui.Paste("张三、" & New String("李"c, 26))
         ui.Click("Btnzh1", "OK")
@@ -82,7 +82,7 @@ Public Class StepTests
     End Sub
 
     <Fact>
-    Public Sub J3_TwoCharacterNamesTakeSlotThreeUnderSettingZeroAndSlotTwoUnderOne()
+    Public Sub TwoCharacterNamesTakeSlotThreeUnderSettingZeroAndSlotTwoUnderOne()
         Dim form = Extract("张三")
         Assert.Equal({"0", "三"}, {form.xm_2(0), form.xm_3(0)})
         ui.Settings(Sub(dialog) CType(dialog.Controls("ComboBox_dmcl"), ComboBox).SelectedIndex = 1)

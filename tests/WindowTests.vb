@@ -7,7 +7,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J1_MainWindowOpensWithOnlyStepOneEnabled()
+    Public Sub MainWindowOpensWithOnlyStepOneEnabled()
         Dim form = ui.Open()
         Assert.True(form.Visible)
         Assert.True(ui.Control("Btnzh1").Enabled)
@@ -17,7 +17,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J8_ClearEmptiesTheRawBoxOnlyAfterYes()
+    Public Sub ClearEmptiesTheRawBoxOnlyAfterYes()
         ui.Open()
         ui.Paste("张三")
         ui.Click("Buttonclr", "No")
@@ -27,7 +27,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J10_AboutShowsTheDescription()
+    Public Sub AboutShowsTheDescription()
         ui.Open()
         Dim text As String = Nothing
         ui.Click("Button_systemabout", New Action(Of Form)(Sub(dialog)
@@ -39,7 +39,7 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub J11_ClosingNeedsYesTwice()
+    Public Sub ClosingNeedsYesTwice()
         Dim form = ui.Open()
         ui.Run(AddressOf form.Close, "No")
         Assert.True(form.Visible)
