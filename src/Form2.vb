@@ -55,7 +55,7 @@ Public Class Form2
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 
@@ -78,7 +78,7 @@ Public Class Form2
             myreader = mycmd.ExecuteReader
             Dim returnbs As String
             If myreader.Read Then
-                returnbs = myreader.GetString(0).ToString
+                returnbs = myreader.GetString(0)
             Else
                 returnbs = "0"
             End If
@@ -226,7 +226,7 @@ Public Class Form2
             If Not System.IO.Directory.Exists(Application.StartupPath & "\bak") Then System.IO.Directory.CreateDirectory(Application.StartupPath & "\bak")
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 
@@ -299,7 +299,7 @@ Public Class Form2
                 MsgBox("姓名划分操作完毕，划分后的姓名共有 " & Me.TextBoxhuafenhou.Lines.Length.ToString & " 个 。", MsgBoxStyle.Information)
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
     End Sub
@@ -587,7 +587,7 @@ Public Class Form2
             Me.btnzhh3.BackColor = Drawing.Color.Lime
             MsgBox("姓名提取操作完毕，提取后的姓名共有 " & Me.TextBoxtiquhou.Lines.Length.ToString & " 个！", MsgBoxStyle.Information)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 
@@ -712,7 +712,7 @@ Public Class Form2
 
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 
@@ -732,7 +732,7 @@ Public Class Form2
             Me.btnzhh4.BackColor = old_color
             Exit Sub
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
     End Sub
@@ -785,7 +785,7 @@ Public Class Form2
             ' This opens the file with the program registered for .txt files.
             Diagnostics.Process.Start(current_time)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
     End Sub
@@ -831,7 +831,7 @@ Public Class Form2
             Me.ChBox_2.BackColor = Color.Empty
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 
@@ -872,7 +872,7 @@ Public Class Form2
 
             Me.ChBox_3.BackColor = Color.Empty
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 
@@ -917,7 +917,7 @@ Public Class Form2
             sw.Close()
             Diagnostics.Process.Start(current_time)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
     End Sub
@@ -961,7 +961,7 @@ Public Class Form2
             sw.Close()
             Diagnostics.Process.Start(current_time)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 
@@ -1019,7 +1019,7 @@ Public Class Form2
             Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader()
             If dr.Read() Then
                 intbihua = dr.GetValue(0)
-                strbishun = dr.GetString(1).ToString()
+                strbishun = dr.GetString(1)
                 ' A missing same-order rank is stored as 0, which sorts first among characters
                 ' with equal stroke data.
                 If IsDBNull(dr.GetValue(2)) Then
@@ -1095,7 +1095,7 @@ Public Class Form2
             mydb_con.Dispose()
             Return returngz
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Function
         End Try
 
@@ -1124,7 +1124,7 @@ Public Class Form2
             mydb_con.Dispose()
             Return returngz
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Function
         End Try
 

@@ -43,7 +43,7 @@ Public Class Form_paraset
             Me.ComboBox_pxgz.SelectedIndex = getpara("select paixuguize from pxgzbiao")
             Me.ComboBox_dmcl.SelectedIndex = getpara("select danmingchuli from dmclbiao")
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -56,7 +56,7 @@ Public Class Form_paraset
             setpara("update dmclbiao set danmingchuli=?", Me.ComboBox_dmcl.SelectedIndex)
             MsgBox("参数设置保存完毕！", MsgBoxStyle.Information)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
