@@ -593,7 +593,7 @@ Public Class Form2
 
     End Sub
 
-    Private Sub btnzhh3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnzhh3.Click
+    Private Sub btnzhh3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnzhh3.Click
         Try
             Me.TextBoxpaixuhou.Clear()
             ' Clearing first makes Fill create a new "biao" table. Every reader below relies on it
@@ -718,7 +718,7 @@ Public Class Form2
 
     End Sub
 
-    Private Sub btnzhh4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnzhh4.Click
+    Private Sub btnzhh4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnzhh4.Click
         Try
             ' The grid toggles with each click. Width 1024 leaves room for it, and width 647 shows
             ' only the text columns.
@@ -772,18 +772,18 @@ Public Class Form2
                 strzf = strzf.Substring(0, strzf.Length - strfh.Length)
             End If
 
-            Dim current_time As String
+            Dim export_file As String
             ' The time parts are concatenated without zero padding, so different moments can
             ' produce the same name.
-            current_time = Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\兴远姓名笔画排序系统_" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & ".txt"
+            export_file = Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\兴远姓名笔画排序系统_" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & ".txt"
 
             ' The file is opened for append. A second export that produces the same timestamp name
             ' adds to the existing file instead of replacing it.
-            Dim sw As New StreamWriter(current_time, True)
+            Dim sw As New StreamWriter(export_file, True)
             sw.WriteLine(strzf)
             sw.Close()
             ' This opens the file with the program registered for .txt files.
-            Diagnostics.Process.Start(current_time)
+            Diagnostics.Process.Start(export_file)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -796,7 +796,7 @@ Public Class Form2
             ' rebuilt from the raw text with the same separator rules as Btnzh1_Click.
             If Me.ChBox_2.Checked Then
                 ' This reads ds.Tables(0), which exists only after a sort. The checkbox is enabled
-                ' only at the end of btnzhh3_Click_1.
+                ' only at the end of btnzhh3_Click.
                 If Me.ds.Tables(0).Rows.Count > 0 Then
                     Me.TextBoxhuafenhou.Clear()
                     Me.ProgressBar1.Maximum = (Me.ds.Tables(0).Rows.Count - 1)
@@ -909,13 +909,13 @@ Public Class Form2
             If strzf.Length > 1 Then
                 strzf = strzf.Substring(0, strzf.Length - strfh.Length)
             End If
-            Dim current_time As String
-            current_time = Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\兴远姓名笔画排序系统_" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & ".txt"
+            Dim export_file As String
+            export_file = Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\兴远姓名笔画排序系统_" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & ".txt"
 
-            Dim sw As New StreamWriter(current_time, True)
+            Dim sw As New StreamWriter(export_file, True)
             sw.WriteLine(strzf)
             sw.Close()
-            Diagnostics.Process.Start(current_time)
+            Diagnostics.Process.Start(export_file)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -953,13 +953,13 @@ Public Class Form2
             If strzf.Length > 1 Then
                 strzf = strzf.Substring(0, strzf.Length - strfh.Length)
             End If
-            Dim current_time As String
-            current_time = Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\兴远姓名笔画排序系统_" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & ".txt"
+            Dim export_file As String
+            export_file = Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\兴远姓名笔画排序系统_" & Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second & ".txt"
 
-            Dim sw As New StreamWriter(current_time, True)
+            Dim sw As New StreamWriter(export_file, True)
             sw.WriteLine(strzf)
             sw.Close()
-            Diagnostics.Process.Start(current_time)
+            Diagnostics.Process.Start(export_file)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -1009,12 +1009,12 @@ Public Class Form2
         intbihua = 0
         strbishun = ""
         inttongbishun_sx = 0
-        Dim mydb_conn2 As New OleDb.OleDbConnection
+        Dim mydb_conn As New OleDb.OleDbConnection
         Try
-            mydb_conn2.ConnectionString = "Provider=Microsoft.jet.oledb.4.0;Data source=" & strsjwj & ";"
-            mydb_conn2.Open()
+            mydb_conn.ConnectionString = "Provider=Microsoft.jet.oledb.4.0;Data source=" & strsjwj & ";"
+            mydb_conn.Open()
             Dim strsql As String = "select bihua_z ,bishun,tongbishun_sx from hanzibiao where hanzi=?"
-            Dim cmd As New OleDb.OleDbCommand(strsql, mydb_conn2)
+            Dim cmd As New OleDb.OleDbCommand(strsql, mydb_conn)
             cmd.Parameters.AddWithValue("?", If(strhz, ""))
             Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader()
             If dr.Read() Then
@@ -1041,18 +1041,18 @@ Public Class Form2
                 strbishun = InputBox("没有找到汉字 " & strhz & " 的笔顺，请手工输入(默认为空，笔顺规定：横1 竖2 撇3 挎4 折5)：", "汉字笔顺信息手工输入", "")
                 ' An empty or blank answer skips validation and is stored as entered.
                 If strbishun.Trim.Length > 0 Then
-                    Dim tmpflag As Boolean = False
+                    Dim invalid_digit As Boolean = False
                     Do
-                        tmpflag = False
+                        invalid_digit = False
                         For Count2 = 0 To strbishun.Length - 1
                             ' ASCII 49 to 53 are the digits "1" to "5", so only those five stroke
                             ' codes pass. An empty re-entry has no characters to check and is
                             ' accepted.
                             If Asc(strbishun.Substring(Count2, 1)) > 53 Or Asc(strbishun.Substring(Count2, 1)) < 49 Then
-                                tmpflag = True
+                                invalid_digit = True
                             End If
                         Next
-                        If Not tmpflag Then Exit Do
+                        If Not invalid_digit Then Exit Do
                         MsgBox("汉字笔顺应该由 1 2 3 4 5 中的数字组成，请重新输入！", MsgBoxStyle.Exclamation)
                         strbishun = InputBox("没有找到汉字 " & strhz & " 的笔顺，请手工输入(默认为空，笔顺规定：横1 竖2 撇3 挎4 折5)：", "汉字笔顺信息手工输入", "")
                     Loop
@@ -1061,12 +1061,12 @@ Public Class Form2
             End If
 
             cmd.Dispose()
-            mydb_conn2.Close()
-            mydb_conn2.Dispose()
+            mydb_conn.Close()
+            mydb_conn.Dispose()
         Catch ex As Exception
             MessageBox.Show("出错了，错误代码为211003，请与售后服务联系！", "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            mydb_conn2.Close()
-            mydb_conn2.Dispose()
+            mydb_conn.Close()
+            mydb_conn.Dispose()
 
         End Try
 
@@ -1114,15 +1114,15 @@ Public Class Form2
             Dim mysqlstr As String = "select danmingchuli from dmclbiao"
             mycmd = New OleDb.OleDbCommand(mysqlstr, mydb_con)
             myreader = mycmd.ExecuteReader
-            Dim returngz As Integer = 0
+            Dim returndmcl As Integer = 0
             If myreader.Read Then
-                returngz = myreader.GetValue(0)
+                returndmcl = myreader.GetValue(0)
             End If
 
             mycmd.Dispose()
             mydb_con.Close()
             mydb_con.Dispose()
-            Return returngz
+            Return returndmcl
         Catch ex As Exception
             MessageBox.Show(ex.Message, "错误提示", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Function
